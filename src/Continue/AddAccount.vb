@@ -1,0 +1,78 @@
+Imports System.Net
+Namespace [Continue]
+Public Class AddAccount
+    Public username As String
+    Public password As String
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        Application.Exit()
+    End Sub
+    Public Shared Sub UploadStringCallback2(ByVal sender As Object, ByVal e As UploadStringCompletedEventArgs)
+        Dim reply As String
+        Try
+            reply = e.Result
+            If reply = "success" Then
+                AddAccount.panError.Visible = True
+                My.Settings.username = AddAccount.username
+                My.Settings.password = AddAccount.password
+                AddAccount.Label6.Text = "Successfully logged in"
+                AddAccount.panError.BackColor = Color.OliveDrab
+                AddAccount.Label6.BackColor = Color.OliveDrab
+                AddAccount.Timer1.Enabled = True
+            Else
+                AddAccount.Label6.BackColor = Color.IndianRed
+                AddAccount.Label6.Text = "Username or Password is incorrect. please check the details entered"
+                AddAccount.panError.Visible = True
+            End If
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        End Try
+    End Sub
+    Private Sub bttnLogin_Click(sender As Object, e As EventArgs) Handles bttnLogin.Click
+        username = txtBxUsrNm.Text
+        password = txtBxPass.Text
+        Dim wc2 As New System.Net.WebClient()
+
+        wc2.Headers("content-type") = "application/x-www-form-urlencoded"
+        AddHandler wc2.UploadStringCompleted, AddressOf UploadStringCallback2
+        Dim uri2 As New Uri("http://www.dorsatix.example/jqueryapi/api.php")
+        wc2.UploadStringAsync(uri2,
+                                         "logusrnm=" + Uri.EscapeDataString(txtBxUsrNm.Text) + "&logpass=" + Uri.EscapeDataString(txtBxPass.Text) + "&devnm=" + My.Computer.Name.ToString() + "&opt=" + "1")
+
+        If System.IO.Directory.Exists(Application.StartupPath + "/" + txtBxUsrNm.Text) Then
+
+        Else
+
+            System.IO.Directory.CreateDirectory(Application.StartupPath + "/" + txtBxUsrNm.Text)
+
+        End If
+    End Sub
+
+    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
+        Me.Close()
+    End Sub
+
+    Private Sub chkBxContinu_CheckedChanged(sender As Object, e As EventArgs) Handles chkBxContinu.CheckedChanged
+        If chkBxContinu.Checked = True Then
+            MsgBox("This feature requires a working internet connection to work so please make sure you are connected at all times when this feature is enabled")
+        End If
+    End Sub
+
+    Private Sub AddAccount_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        If My.Settings.username <> "" And My.Settings.password <> "" Then
+            Me.Close()
+        End If
+    End Sub
+
+    Private Sub Button18_Click(sender As Object, e As EventArgs) Handles Button18.Click
+        panEULA.Visible = False
+    End Sub
+
+    Private Sub bttnCreate_Click(sender As Object, e As EventArgs) Handles bttnCreate.Click
+        Application.Exit()
+    End Sub
+
+    Private Sub lblClick_Click(sender As Object, e As EventArgs) Handles lblClick.Click
+        System.Diagnostics.Process.Start("http://www.dorsatix.example/login/register.php")
+    End Sub
+End Class
+End Namespace
