@@ -34,7 +34,7 @@ Public Class AddAccount
 
         wc2.Headers("content-type") = "application/x-www-form-urlencoded"
         AddHandler wc2.UploadStringCompleted, AddressOf UploadStringCallback2
-        Dim uri2 As New Uri("http://www.dorsatix.example/jqueryapi/api.php")
+        Dim uri2 As New Uri(My.Settings.apiurl)
         wc2.UploadStringAsync(uri2,
                                          "logusrnm=" + Uri.EscapeDataString(txtBxUsrNm.Text) + "&logpass=" + Uri.EscapeDataString(txtBxPass.Text) + "&devnm=" + My.Computer.Name.ToString() + "&opt=" + "1")
 

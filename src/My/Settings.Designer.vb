@@ -74,6 +74,15 @@ Namespace My
                 Me("codetoggle") = value
             End Set
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://www.dorsatix.example/jqueryapi/api.php")>  _
+        Public ReadOnly Property apiurl() As String
+            Get
+                Return CType(Me("apiurl"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
