@@ -224,7 +224,7 @@ Partial Class AddAccount
         Me.panEULA.Controls.Add(Me.Label8)
         Me.panEULA.Location = New System.Drawing.Point(24, 12)
         Me.panEULA.Name = "panEULA"
-        Me.panEULA.Size = New System.Drawing.Size(435, 487)
+        Me.panEULA.Size = New System.Drawing.Size(770, 487)
         Me.panEULA.TabIndex = 14
         '
         'Button18
