@@ -72,7 +72,7 @@ Public Class AddAccount
     End Sub
 
     Private Sub lblClick_Click(sender As Object, e As EventArgs) Handles lblClick.Click
-        System.Diagnostics.Process.Start("http://www.dorsatix.example/login/register.php")
+        System.Diagnostics.Process.Start("xdg-open", "http://www.dorsatix.example/login/register.php")
     End Sub
 End Class
 End Namespace
