@@ -38,14 +38,12 @@ Public Class LoginTests
     <Fact>
     Sub SavedAccountIsKeptAndSkipsTheLogin()
         SaveAccount("demo")
-        Dim loginStayed = False
-        Using WhenModal(Sub(login)
-                            loginStayed = login.DialogResult = DialogResult.None
-                            login.Close()
-                        End Sub)
+        Dim clock = Stopwatch.StartNew()
+        Using WhenModal(Sub(login) Return)
             My.Forms.mainfrm.Show()
         End Using
-        Assert.False(loginStayed)
+        Assert.True(clock.Elapsed.TotalSeconds < 5, "the login stayed open until it was closed for the test")
+        Assert.False(My.Forms.AddAccount.Visible)
         Assert.True(My.Forms.mainfrm.Visible)
     End Sub
 
