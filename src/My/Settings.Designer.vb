@@ -77,7 +77,7 @@ Namespace My
         
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://www.dorsatix.example/jqueryapi/api.php")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://www.dorsatix.example/jqueryapi/api.php")>  _
         Public ReadOnly Property apiurl() As String
             Get
                 Return CType(Me("apiurl"),String)
