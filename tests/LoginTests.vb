@@ -49,6 +49,7 @@ Public Class LoginTests
 
     <Fact>
     Sub GoodLoginIsKeptAndClosesTheLogin()
+        Assert.StartsWith("https://", CStr(My.Settings.Properties("apiurl").DefaultValue))
         Dim folder = Path.Combine(Application.StartupPath, user)
         Using service = SignInService()
             Using WhenModal(Sub(login)
@@ -64,7 +65,8 @@ Public Class LoginTests
         Assert.Equal("Successfully logged in", My.Forms.AddAccount.Label6.Text)
         Assert.Equal(Color.OliveDrab, My.Forms.AddAccount.Label6.BackColor)
         Assert.Equal(user, My.Settings.username)
-        Assert.Equal("continue", My.Settings.password)
+        Dim kept = System.Security.Cryptography.ProtectedData.Unprotect(Convert.FromBase64String(My.Settings.password), Nothing, System.Security.Cryptography.DataProtectionScope.CurrentUser)
+        Assert.Equal("continue", Text.Encoding.UTF8.GetString(kept))
         Assert.True(made)
         Assert.False(My.Forms.AddAccount.Visible)
         Assert.True(My.Forms.mainfrm.Visible)

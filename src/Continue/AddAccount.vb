@@ -13,7 +13,7 @@ Public Class AddAccount
             If reply = "success" Then
                 AddAccount.panError.Visible = True
                 My.Settings.username = AddAccount.username
-                My.Settings.password = AddAccount.password
+                My.Settings.password = Convert.ToBase64String(System.Security.Cryptography.ProtectedData.Protect(System.Text.Encoding.UTF8.GetBytes(AddAccount.password), Nothing, System.Security.Cryptography.DataProtectionScope.CurrentUser))
                 AddAccount.Label6.Text = "Successfully logged in"
                 AddAccount.panError.BackColor = Color.OliveDrab
                 AddAccount.Label6.BackColor = Color.OliveDrab
