@@ -62,8 +62,8 @@ Public Class LoginTests
         End Using
         Dim made = Directory.Exists(folder)
         If made Then Directory.Delete(folder)
-        Assert.Equal("Successfully logged in", My.Forms.AddAccount.Label6.Text)
-        Assert.Equal(Color.OliveDrab, My.Forms.AddAccount.Label6.BackColor)
+        Assert.Equal("Successfully logged in", My.Forms.AddAccount.lblError.Text)
+        Assert.Equal(Color.OliveDrab, My.Forms.AddAccount.lblError.BackColor)
         Assert.Equal(user, My.Settings.username)
         Dim kept = System.Security.Cryptography.ProtectedData.Unprotect(Convert.FromBase64String(My.Settings.password), Nothing, System.Security.Cryptography.DataProtectionScope.CurrentUser)
         Assert.Equal("continue", Text.Encoding.UTF8.GetString(kept))
@@ -80,10 +80,10 @@ Public Class LoginTests
             login.txtBxUsrNm.Text = user
             login.txtBxPass.Text = "wrong"
             login.bttnLogin.PerformClick()
-            WaitFor(Function() login.Label6.BackColor = Color.IndianRed)
+            WaitFor(Function() login.lblError.BackColor = Color.IndianRed)
         End Using
         Directory.Delete(Path.Combine(Application.StartupPath, user))
-        Assert.Equal("Username or Password is incorrect. please check the details entered", login.Label6.Text)
+        Assert.Equal("Username or Password is incorrect. please check the details entered", login.lblError.Text)
         Assert.True(login.panError.Visible)
         Assert.Equal("", My.Settings.username)
         Assert.Equal("", My.Settings.password)
@@ -95,9 +95,9 @@ Public Class LoginTests
         Dim login = My.Forms.AddAccount
         login.Show()
         Assert.True(login.panEULA.Visible)
-        Assert.True(login.panEULA.ClientRectangle.Contains(login.Button18.Bounds))
-        Assert.True(login.panEULA.ClientRectangle.Contains(login.bttnCreate.Bounds))
-        login.Button18.PerformClick()
+        Assert.True(login.panEULA.ClientRectangle.Contains(login.bttnAccept.Bounds))
+        Assert.True(login.panEULA.ClientRectangle.Contains(login.bttnDecline.Bounds))
+        login.bttnAccept.PerformClick()
         Assert.False(login.panEULA.Visible)
     End Sub
 
@@ -105,7 +105,7 @@ Public Class LoginTests
     Sub ClosingTheLoginEndsTheProgram()
         Dim login = My.Forms.AddAccount
         login.Show()
-        Assert.True(EndsProgram(login, AddressOf login.Button1.PerformClick))
+        Assert.True(EndsProgram(login, AddressOf login.bttnClose.PerformClick))
     End Sub
 
     <Fact>

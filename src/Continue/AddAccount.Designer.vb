@@ -32,18 +32,18 @@ Partial Class AddAccount
         Me.bttnLogin = New System.Windows.Forms.Button()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.Label2 = New System.Windows.Forms.Label()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.bttnClose = New System.Windows.Forms.Button()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.lblClick = New System.Windows.Forms.Label()
         Me.Label5 = New System.Windows.Forms.Label()
         Me.panError = New System.Windows.Forms.Panel()
-        Me.Label6 = New System.Windows.Forms.Label()
+        Me.lblError = New System.Windows.Forms.Label()
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
         Me.chkBxContinu = New System.Windows.Forms.CheckBox()
         Me.Label7 = New System.Windows.Forms.Label()
         Me.panEULA = New System.Windows.Forms.Panel()
-        Me.Button18 = New System.Windows.Forms.Button()
-        Me.bttnCreate = New System.Windows.Forms.Button()
+        Me.bttnAccept = New System.Windows.Forms.Button()
+        Me.bttnDecline = New System.Windows.Forms.Button()
         Me.RichTextBox1 = New System.Windows.Forms.RichTextBox()
         Me.Label8 = New System.Windows.Forms.Label()
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -119,21 +119,21 @@ Partial Class AddAccount
         Me.Label2.TabIndex = 6
         Me.Label2.Text = "Password"
         '
-        'Button1
+        'bttnClose
         '
-        Me.Button1.BackColor = System.Drawing.Color.White
-        Me.Button1.FlatAppearance.BorderSize = 0
-        Me.Button1.FlatAppearance.MouseDownBackColor = System.Drawing.Color.Tomato
-        Me.Button1.FlatAppearance.MouseOverBackColor = System.Drawing.Color.MistyRose
-        Me.Button1.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.Button1.Font = New System.Drawing.Font("Calibri", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Button1.ForeColor = System.Drawing.Color.DimGray
-        Me.Button1.Location = New System.Drawing.Point(775, 0)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(38, 30)
-        Me.Button1.TabIndex = 7
-        Me.Button1.Text = "X"
-        Me.Button1.UseVisualStyleBackColor = False
+        Me.bttnClose.BackColor = System.Drawing.Color.White
+        Me.bttnClose.FlatAppearance.BorderSize = 0
+        Me.bttnClose.FlatAppearance.MouseDownBackColor = System.Drawing.Color.Tomato
+        Me.bttnClose.FlatAppearance.MouseOverBackColor = System.Drawing.Color.MistyRose
+        Me.bttnClose.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.bttnClose.Font = New System.Drawing.Font("Calibri", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.bttnClose.ForeColor = System.Drawing.Color.DimGray
+        Me.bttnClose.Location = New System.Drawing.Point(775, 0)
+        Me.bttnClose.Name = "bttnClose"
+        Me.bttnClose.Size = New System.Drawing.Size(38, 30)
+        Me.bttnClose.TabIndex = 7
+        Me.bttnClose.Text = "X"
+        Me.bttnClose.UseVisualStyleBackColor = False
         '
         'Label3
         '
@@ -169,24 +169,24 @@ Partial Class AddAccount
         'panError
         '
         Me.panError.BackColor = System.Drawing.Color.DarkSeaGreen
-        Me.panError.Controls.Add(Me.Label6)
+        Me.panError.Controls.Add(Me.lblError)
         Me.panError.Location = New System.Drawing.Point(551, 160)
         Me.panError.Name = "panError"
         Me.panError.Size = New System.Drawing.Size(221, 36)
         Me.panError.TabIndex = 11
         Me.panError.Visible = False
         '
-        'Label6
+        'lblError
         '
-        Me.Label6.BackColor = System.Drawing.Color.OliveDrab
-        Me.Label6.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.Label6.ForeColor = System.Drawing.Color.White
-        Me.Label6.Location = New System.Drawing.Point(0, 0)
-        Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(221, 36)
-        Me.Label6.TabIndex = 0
-        Me.Label6.Text = "Successfully logged in"
-        Me.Label6.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.lblError.BackColor = System.Drawing.Color.OliveDrab
+        Me.lblError.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.lblError.ForeColor = System.Drawing.Color.White
+        Me.lblError.Location = New System.Drawing.Point(0, 0)
+        Me.lblError.Name = "lblError"
+        Me.lblError.Size = New System.Drawing.Size(221, 36)
+        Me.lblError.TabIndex = 0
+        Me.lblError.Text = "Successfully logged in"
+        Me.lblError.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Timer1
         '
@@ -218,8 +218,8 @@ Partial Class AddAccount
         'panEULA
         '
         Me.panEULA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.panEULA.Controls.Add(Me.Button18)
-        Me.panEULA.Controls.Add(Me.bttnCreate)
+        Me.panEULA.Controls.Add(Me.bttnAccept)
+        Me.panEULA.Controls.Add(Me.bttnDecline)
         Me.panEULA.Controls.Add(Me.RichTextBox1)
         Me.panEULA.Controls.Add(Me.Label8)
         Me.panEULA.Location = New System.Drawing.Point(24, 12)
@@ -227,39 +227,39 @@ Partial Class AddAccount
         Me.panEULA.Size = New System.Drawing.Size(770, 487)
         Me.panEULA.TabIndex = 14
         '
-        'Button18
+        'bttnAccept
         '
-        Me.Button18.BackColor = System.Drawing.Color.DarkSeaGreen
-        Me.Button18.FlatAppearance.BorderColor = System.Drawing.Color.White
-        Me.Button18.FlatAppearance.BorderSize = 0
-        Me.Button18.FlatAppearance.MouseDownBackColor = System.Drawing.Color.Transparent
-        Me.Button18.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.Button18.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Button18.ForeColor = System.Drawing.Color.White
-        Me.Button18.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
-        Me.Button18.Location = New System.Drawing.Point(616, 446)
-        Me.Button18.Name = "Button18"
-        Me.Button18.Size = New System.Drawing.Size(120, 20)
-        Me.Button18.TabIndex = 15
-        Me.Button18.Text = "Hey I Accept"
-        Me.Button18.UseVisualStyleBackColor = False
+        Me.bttnAccept.BackColor = System.Drawing.Color.DarkSeaGreen
+        Me.bttnAccept.FlatAppearance.BorderColor = System.Drawing.Color.White
+        Me.bttnAccept.FlatAppearance.BorderSize = 0
+        Me.bttnAccept.FlatAppearance.MouseDownBackColor = System.Drawing.Color.Transparent
+        Me.bttnAccept.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.bttnAccept.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.bttnAccept.ForeColor = System.Drawing.Color.White
+        Me.bttnAccept.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.bttnAccept.Location = New System.Drawing.Point(616, 446)
+        Me.bttnAccept.Name = "bttnAccept"
+        Me.bttnAccept.Size = New System.Drawing.Size(120, 20)
+        Me.bttnAccept.TabIndex = 15
+        Me.bttnAccept.Text = "Hey I Accept"
+        Me.bttnAccept.UseVisualStyleBackColor = False
         '
-        'bttnCreate
+        'bttnDecline
         '
-        Me.bttnCreate.BackColor = System.Drawing.Color.LightCoral
-        Me.bttnCreate.FlatAppearance.BorderColor = System.Drawing.Color.White
-        Me.bttnCreate.FlatAppearance.BorderSize = 0
-        Me.bttnCreate.FlatAppearance.MouseDownBackColor = System.Drawing.Color.Transparent
-        Me.bttnCreate.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.bttnCreate.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.bttnCreate.ForeColor = System.Drawing.Color.White
-        Me.bttnCreate.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.bttnCreate.Location = New System.Drawing.Point(448, 446)
-        Me.bttnCreate.Name = "bttnCreate"
-        Me.bttnCreate.Size = New System.Drawing.Size(161, 20)
-        Me.bttnCreate.TabIndex = 14
-        Me.bttnCreate.Text = "I Don't Accept"
-        Me.bttnCreate.UseVisualStyleBackColor = False
+        Me.bttnDecline.BackColor = System.Drawing.Color.LightCoral
+        Me.bttnDecline.FlatAppearance.BorderColor = System.Drawing.Color.White
+        Me.bttnDecline.FlatAppearance.BorderSize = 0
+        Me.bttnDecline.FlatAppearance.MouseDownBackColor = System.Drawing.Color.Transparent
+        Me.bttnDecline.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.bttnDecline.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.bttnDecline.ForeColor = System.Drawing.Color.White
+        Me.bttnDecline.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.bttnDecline.Location = New System.Drawing.Point(448, 446)
+        Me.bttnDecline.Name = "bttnDecline"
+        Me.bttnDecline.Size = New System.Drawing.Size(161, 20)
+        Me.bttnDecline.TabIndex = 14
+        Me.bttnDecline.Text = "I Don't Accept"
+        Me.bttnDecline.UseVisualStyleBackColor = False
         '
         'RichTextBox1
         '
@@ -296,7 +296,7 @@ Partial Class AddAccount
         Me.Controls.Add(Me.Label5)
         Me.Controls.Add(Me.lblClick)
         Me.Controls.Add(Me.Label3)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.bttnClose)
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.bttnLogin)
@@ -325,19 +325,19 @@ Partial Class AddAccount
     Friend WithEvents bttnLogin As System.Windows.Forms.Button
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents bttnClose As System.Windows.Forms.Button
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents lblClick As System.Windows.Forms.Label
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents panError As System.Windows.Forms.Panel
-    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents lblError As System.Windows.Forms.Label
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents chkBxContinu As System.Windows.Forms.CheckBox
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents panEULA As System.Windows.Forms.Panel
     Friend WithEvents RichTextBox1 As System.Windows.Forms.RichTextBox
     Friend WithEvents Label8 As System.Windows.Forms.Label
-    Friend WithEvents Button18 As System.Windows.Forms.Button
-    Friend WithEvents bttnCreate As System.Windows.Forms.Button
+    Friend WithEvents bttnAccept As System.Windows.Forms.Button
+    Friend WithEvents bttnDecline As System.Windows.Forms.Button
 End Class
 End Namespace

@@ -3,7 +3,7 @@ Namespace [Continue]
 Public Class AddAccount
     Public username As String
     Public password As String
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+    Private Sub bttnClose_Click(sender As Object, e As EventArgs) Handles bttnClose.Click
         Application.Exit()
     End Sub
     Public Shared Sub UploadStringCallback2(ByVal sender As Object, ByVal e As UploadStringCompletedEventArgs)
@@ -14,13 +14,13 @@ Public Class AddAccount
                 AddAccount.panError.Visible = True
                 My.Settings.username = AddAccount.username
                 My.Settings.password = Convert.ToBase64String(System.Security.Cryptography.ProtectedData.Protect(System.Text.Encoding.UTF8.GetBytes(AddAccount.password), Nothing, System.Security.Cryptography.DataProtectionScope.CurrentUser))
-                AddAccount.Label6.Text = "Successfully logged in"
+                AddAccount.lblError.Text = "Successfully logged in"
                 AddAccount.panError.BackColor = Color.OliveDrab
-                AddAccount.Label6.BackColor = Color.OliveDrab
+                AddAccount.lblError.BackColor = Color.OliveDrab
                 AddAccount.Timer1.Enabled = True
             Else
-                AddAccount.Label6.BackColor = Color.IndianRed
-                AddAccount.Label6.Text = "Username or Password is incorrect. please check the details entered"
+                AddAccount.lblError.BackColor = Color.IndianRed
+                AddAccount.lblError.Text = "Username or Password is incorrect. please check the details entered"
                 AddAccount.panError.Visible = True
             End If
         Catch ex As Exception
@@ -63,11 +63,11 @@ Public Class AddAccount
         End If
     End Sub
 
-    Private Sub Button18_Click(sender As Object, e As EventArgs) Handles Button18.Click
+    Private Sub bttnAccept_Click(sender As Object, e As EventArgs) Handles bttnAccept.Click
         panEULA.Visible = False
     End Sub
 
-    Private Sub bttnCreate_Click(sender As Object, e As EventArgs) Handles bttnCreate.Click
+    Private Sub bttnDecline_Click(sender As Object, e As EventArgs) Handles bttnDecline.Click
         Application.Exit()
     End Sub
 
