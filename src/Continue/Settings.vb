@@ -15,7 +15,7 @@ Public Class Settings
     ''' <summary>
     ''' Runs for the logout button; any answer but Yes leaves the settings untouched.
     ''' </summary>
-    Private Sub bttnLogin_Click_1(sender As Object, e As EventArgs) Handles bttnLogout.Click
+    Private Sub bttnLogout_Click(sender As Object, e As EventArgs) Handles bttnLogout.Click
         Dim response As MsgBoxResult = MsgBox("Do you want to Logout. Please Confirm ?", MsgBoxStyle.Exclamation + MsgBoxStyle.YesNo, "Confirm")
         If response = MsgBoxResult.Yes Then
             My.Settings.username = ""
