@@ -6,7 +6,7 @@ Public Class AddAccount
     Private Sub bttnClose_Click(sender As Object, e As EventArgs) Handles bttnClose.Click
         Application.Exit()
     End Sub
-    Public Shared Sub UploadStringCallback2(ByVal sender As Object, ByVal e As UploadStringCompletedEventArgs)
+    Public Shared Sub UploadStringCallback(ByVal sender As Object, ByVal e As UploadStringCompletedEventArgs)
         Dim reply As String
         Try
             reply = e.Result
@@ -30,13 +30,12 @@ Public Class AddAccount
     Private Sub bttnLogin_Click(sender As Object, e As EventArgs) Handles bttnLogin.Click
         username = txtBxUsrNm.Text
         password = txtBxPass.Text
-        Dim wc2 As New System.Net.WebClient()
+        Dim wc As New System.Net.WebClient()
 
-        wc2.Headers("content-type") = "application/x-www-form-urlencoded"
-        AddHandler wc2.UploadStringCompleted, AddressOf UploadStringCallback2
-        Dim uri2 As New Uri(My.Settings.apiurl)
-        wc2.UploadStringAsync(uri2,
-                                         "logusrnm=" + Uri.EscapeDataString(txtBxUsrNm.Text) + "&logpass=" + Uri.EscapeDataString(txtBxPass.Text) + "&devnm=" + My.Computer.Name.ToString() + "&opt=" + "1")
+        wc.Headers("content-type") = "application/x-www-form-urlencoded"
+        AddHandler wc.UploadStringCompleted, AddressOf UploadStringCallback
+        wc.UploadStringAsync(New Uri(My.Settings.apiurl),
+                                         "logusrnm=" + Uri.EscapeDataString(txtBxUsrNm.Text) + "&logpass=" + Uri.EscapeDataString(txtBxPass.Text) + "&devnm=" + My.Computer.Name + "&opt=" + "1")
 
         If System.IO.Directory.Exists(Application.StartupPath + "/" + txtBxUsrNm.Text) Then
 
